@@ -9,7 +9,7 @@ Public Class Form1
     ''' adds it there, so repeated ticks show each row once.
     ''' </summary>
     Sub getmsg()
-        Dim oledbConnection As New OleDbConnection("Provider=microsoft.jet.oledb.4.0;Data Source=\\192.168.0.45\chat\chat.mdb")
+        Dim oledbConnection As New OleDbConnection(My.Settings.chatConnectionString)
         oledbConnection.Open()
         Dim commande As New OleDbCommand("select * from chat", oledbConnection)
         Dim lecteur As OleDbDataReader
@@ -31,7 +31,7 @@ Public Class Form1
         oledbConnection.Close()
     End Sub
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
-        Dim oledbConnection As New OleDbConnection("Provider=microsoft.jet.oledb.4.0;Data Source=\\192.168.0.45\chat\chat.mdb")
+        Dim oledbConnection As New OleDbConnection(My.Settings.chatConnectionString)
         oledbConnection.Open()
         Dim commande As New OleDbCommand("select * from chat", oledbConnection)
         Dim lecteur As OleDbDataReader
@@ -57,7 +57,7 @@ Public Class Form1
     End Sub
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
-        Dim oledbConnection As New OleDbConnection("Provider=microsoft.jet.oledb.4.0;Data Source=\\192.168.0.45\chat\chat.mdb")
+        Dim oledbConnection As New OleDbConnection(My.Settings.chatConnectionString)
         oledbConnection.Open()
         Dim lecteur As OleDbDataReader
 

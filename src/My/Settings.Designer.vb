@@ -39,6 +39,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("Provider=microsoft.jet.oledb.4.0;Data Source=chat.mdb")> _
+        Public ReadOnly Property chatConnectionString() As String
+            Get
+                Return CType(Me("chatConnectionString"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -1,0 +1,1 @@
+create table chat (id integer primary key autoincrement, login text, message text);

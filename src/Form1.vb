@@ -15,7 +15,7 @@ Public Class Form1
         Dim lecteur As OleDbDataReader
         lecteur = commande.ExecuteReader
         While lecteur.Read
-            If Not MaskedTextBox1.Text.Contains(lecteur(0)) Then
+            If Not MaskedTextBox1.Text.Split(";"c).Contains(CStr(lecteur(0))) Then
 
                 ' Columns are read by position from select *, so the table's column order decides
                 ' what is shown.
@@ -39,10 +39,12 @@ Public Class Form1
         For Each c As Char In RichTextBox1.Text
         Next
         While lecteur.Read
-            RichTextBox1.AppendText(lecteur(1) & " : " & lecteur(2) & vbCrLf)
-            If MaskedTextBox1.Text = "" Then
-                MaskedTextBox1.AppendText(CStr(lecteur(0)))
-            Else : MaskedTextBox1.AppendText(";" & lecteur(0))
+            If Not MaskedTextBox1.Text.Split(";"c).Contains(CStr(lecteur(0))) Then
+                RichTextBox1.AppendText(lecteur(1) & " : " & lecteur(2) & vbCrLf)
+                If MaskedTextBox1.Text = "" Then
+                    MaskedTextBox1.AppendText(CStr(lecteur(0)))
+                Else : MaskedTextBox1.AppendText(";" & lecteur(0))
+                End If
             End If
 
         End While

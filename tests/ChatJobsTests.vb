@@ -61,6 +61,9 @@ Public Class ChatJobsTests
         Dim bob = StartClient("bob")
         Click(bob, "Button2")
         Assert.Equal("ann : bonjour" & vbLf & "carl : salut" & vbLf, Shown(bob))
+        ' Joining again shows no row twice.
+        Click(bob, "Button2")
+        Assert.Equal("ann : bonjour" & vbLf & "carl : salut" & vbLf, Shown(bob))
     End Sub
 
     <Fact>

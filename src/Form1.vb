@@ -36,8 +36,6 @@ Public Class Form1
         Dim commande As New OleDbCommand("select * from chat", oledbConnection)
         Dim lecteur As OleDbDataReader
         lecteur = commande.ExecuteReader
-        For Each c As Char In RichTextBox1.Text
-        Next
         While lecteur.Read
             If Not MaskedTextBox1.Text.Split(";"c).Contains(CStr(lecteur(0))) Then
                 RichTextBox1.AppendText(lecteur(1) & " : " & lecteur(2) & vbCrLf)
